@@ -196,13 +196,12 @@ Public Class FormMain
         '// Get oledb-connectionstring
         XTDatabaseGetConnectionString(connectionstring)
 
-        '// Open OLEDB-Connection to database
-        DBConnection = New System.Data.OleDb.OleDbConnection(connectionstring.ToString)
-
         '// Read data from database
         Try
-            ' Any failure while opening or filling is caught and shown in a message box, so the
-            ' grid keeps its previous data.
+            ' Any failure while creating, opening or filling is caught and shown in a message box,
+            ' so the grid keeps its previous data.
+            '// Open OLEDB-Connection to database
+            DBConnection = New System.Data.OleDb.OleDbConnection(connectionstring.ToString)
             DBConnection.Open()
             dbAdapter = New System.Data.OleDb.OleDbDataAdapter(selectstring, DBConnection)
             dbAdapter.Fill(datasetResult)

@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 ''' are members of xtapi too. No DllImport below sets a CharSet, so String and StringBuilder
 ''' arguments are marshalled as single-byte ANSI text.
 ''' </summary>
-Module xtapi
+Public Module xtapi
 
     'Define Dll name    
     Public Const XTAPIDLLName As String = "xtapi.dll"

@@ -1,6 +1,6 @@
 using System;
 using System.Windows.Forms;
-using XTAPI = XpertTimer.Xtapi;
+using XTAPI = DemoXTAPIVB.xtapi;
 
 namespace DemoXTAPIVCSApplication {
     public partial class FormMain : Form {
@@ -178,12 +178,12 @@ namespace DemoXTAPIVCSApplication {
             XTAPI.XTDatabaseGetConnectionString(SQLConnectionString);
             ConnectionString = SQLConnectionString.ToString();
 
-            //Build OLEDB-Connection
-            System.Data.OleDb.OleDbConnection MyConnection = new System.Data.OleDb.OleDbConnection(ConnectionString);
             SQLString = "select * from times"; //Open Times for demo
-            // Any failure while opening or filling is shown as the full exception text, and the
-            // grid keeps whatever it showed before. DisplayStatus still runs afterwards.
+            // Any failure while building, opening or filling is shown as the full exception text,
+            // and the grid keeps whatever it showed before. DisplayStatus still runs afterwards.
             try {
+                //Build OLEDB-Connection
+                System.Data.OleDb.OleDbConnection MyConnection = new System.Data.OleDb.OleDbConnection(ConnectionString);
                 System.Data.DataSet MyDataset = new System.Data.DataSet();
                 System.Data.OleDb.OleDbCommand MyCommand;
                 System.Data.OleDb.OleDbDataAdapter MyAdapter;
@@ -202,7 +202,7 @@ namespace DemoXTAPIVCSApplication {
 
         #region "Reading of data"
         /// <summary>
-        /// Every list keeps the record GUID, token 0, as the item Text. All the detail, edit,
+        /// Every list keeps the record GUID, token 1, as the item Text. All the detail, edit,
         /// delete and task handlers read SelectedItems[0].Text back as that key, so the first
         /// column must stay the GUID.
         /// </summary>
@@ -215,8 +215,8 @@ namespace DemoXTAPIVCSApplication {
             if (XTAPI.XTClientGetList(ref ClientList) != 0) { //Get Clientdata
                 Clients = XTAPI.XTBuildStringlistFromString(ClientList.ToString()); //Build the list for displaying
                 foreach (var Client in Clients) {
-                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Client, 0), 0); //Return first value as GUID
-                    Item.SubItems.Add(XTAPI.XTGetToken(Client, 1)); //Return second value as Clientname
+                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Client, 1), 0); //Return first value as GUID
+                    Item.SubItems.Add(XTAPI.XTGetToken(Client, 2)); //Return second value as Clientname
                     lvClients.Items.Add(Item);
                 }
                 DisplayStatus();
@@ -231,8 +231,8 @@ namespace DemoXTAPIVCSApplication {
                 // The same token layout as clients applies: GUID first, then the name.
                 Projects = XTAPI.XTBuildStringlistFromString(ProjectList.ToString()); //Build the list for displaying
                 foreach (var Project in Projects) {
-                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Project, 0), 0); //Return first value as GUID
-                    Item.SubItems.Add(XTAPI.XTGetToken(Project, 1)); //Return second value as Projectname
+                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Project, 1), 0); //Return first value as GUID
+                    Item.SubItems.Add(XTAPI.XTGetToken(Project, 2)); //Return second value as Projectname
                     lvProjects.Items.Add(Item);
                 }
                 DisplayStatus();
@@ -246,9 +246,9 @@ namespace DemoXTAPIVCSApplication {
             if (XTAPI.XTUserGetList(ref UserList) != 0) { //Get Users
                 Users = XTAPI.XTBuildStringlistFromString(UserList.ToString()); //Build the list for displaying
                 foreach (var User in Users) {
-                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(User, 0), 0); //Return first value as GUID
-                    // Tokens 1 and 2 are joined with one space into the single User name column.
-                    Item.SubItems.Add(XTAPI.XTGetToken(User, 1) + " " + XTAPI.XTGetToken(User, 2)); //Return second and third value as User
+                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(User, 1), 0); //Return first value as GUID
+                    // Tokens 2 and 3 are joined with one space into the single User name column.
+                    Item.SubItems.Add(XTAPI.XTGetToken(User, 2) + " " + XTAPI.XTGetToken(User, 3)); //Return second and third value as User
                     lvUsers.Items.Add(Item);
                 }
                 DisplayStatus();
@@ -264,10 +264,10 @@ namespace DemoXTAPIVCSApplication {
             if (XTAPI.XTTimestampGetList(ref TimestampList, "", "", "", "", -1, st, ft) != 0) { //Get Timestamps
                 Timestamps = XTAPI.XTBuildStringlistFromString(TimestampList.ToString()); //Build the list for displaying
                 foreach (var Timestamp in Timestamps) {
-                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Timestamp, 0), 0); //Return first value as GUID
-                    // Token indices are zero-based, so 4, 5 and 6 are the fifth to seventh fields
+                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Timestamp, 1), 0); //Return first value as GUID
+                    // Token positions count from 1, so 5, 6 and 7 are the fifth to seventh fields
                     // of each record. Their values are joined as "from - till = minutes min".
-                    Item.SubItems.Add(XTAPI.XTGetToken(Timestamp, 4) + " - " + XTAPI.XTGetToken(Timestamp, 5) + " = " + XTAPI.XTGetToken(Timestamp, 6) + " min"); //Return 5/6/7 as From/Till
+                    Item.SubItems.Add(XTAPI.XTGetToken(Timestamp, 5) + " - " + XTAPI.XTGetToken(Timestamp, 6) + " = " + XTAPI.XTGetToken(Timestamp, 7) + " min"); //Return 5/6/7 as From/Till
                     lvTimes.Items.Add(Item);
                 }
                 DisplayStatus();
@@ -283,9 +283,9 @@ namespace DemoXTAPIVCSApplication {
             if (XTAPI.XTTaskGetList(ref TaskList, "", "", "", -1, st, ft) != 0) { //Get tasks
                 Tasks = XTAPI.XTBuildStringlistFromString(TaskList.ToString()); //Build the list for displaying
                 foreach (var Task in Tasks) {
-                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Task, 0), 0); //Return first value as GUID
-                    // Token 10, counted from zero, fills the Subject column.
-                    Item.SubItems.Add(XTAPI.XTGetToken(Task, 10)); //Return 3rd value as subject
+                    ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Task, 1), 0); //Return first value as GUID
+                    // Token 11, counted from 1, fills the Subject column.
+                    Item.SubItems.Add(XTAPI.XTGetToken(Task, 11)); //Return 11th value as subject
                     lvTasks.Items.Add(Item);
                 }
                 DisplayStatus();
