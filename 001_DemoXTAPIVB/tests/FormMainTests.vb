@@ -43,12 +43,14 @@ Public Class FormMainTests
     End Sub
 
     <Test> Public Sub DisconnectConnectAndClose()
+        NewClient("Acme")
         Click("btnDisconnect")
         Assert.AreEqual("XTAPI.DLL loaded. Not connected to database.", Status())
         Assert.IsFalse(Find(Of Button)("btnGetClients").Enabled)
         Assert.IsTrue(Find(Of Button)("btnConnect").Enabled)
         Click("btnConnect")
         StringAssert.Contains("Connected to database.", Status())
+        CollectionAssert.AreEqual({"Acme"}, Rows("lvClients"))
         Form.Close()
         Assert.AreEqual(0, XTDatabaseIsConnected())
     End Sub

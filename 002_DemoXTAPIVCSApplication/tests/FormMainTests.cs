@@ -50,11 +50,13 @@ namespace DemoXTAPIVCSApplication {
         }
 
         [Test] public void DisconnectConnectAndClose() {
+            NewClient("Acme");
             Click("btnDisconnect");
             Assert.AreEqual("XTAPI.DLL loaded. Not connected to database.", Status());
             Assert.IsFalse(Find<Button>("btnGetTasks").Enabled);
             Click("btnConnect");
             StringAssert.Contains("CurrentUser = System Administrator", Status());
+            CollectionAssert.AreEqual(new[] { "Acme" }, Rows("lvClients"));
             Form.Close();
             Assert.AreEqual(0, XTAPI.XTDatabaseIsConnected());
         }
