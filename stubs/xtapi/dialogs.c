@@ -57,9 +57,9 @@ static int fields(char *answer, char **field, int want)
 }
 
 /* A --forms dialog with the given entries; NULL on Cancel. */
-static char *form(const char *title, const char **entries, int count)
+static char *form(const char *title, const char *text, const char **entries, int count)
 {
-    const char *args[16] = { "--forms", "--title", title, "--text", title };
+    const char *args[16] = { "--forms", "--title", title, "--text", text };
     char labels[8][80];
     int n = 5;
     for (int i = 0; i < count; i++) {
@@ -167,7 +167,7 @@ EXPORT short XTSelectProject(char *out, char *user, char *client, const char *se
 EXPORT short XTDialogClientNew(char *out)
 {
     const char *entries[] = { "Client name" };
-    char *answer = connected() ? form("New client", entries, 1) : NULL;
+    char *answer = connected() ? form("New client", "New client", entries, 1) : NULL;
     int ok = answer != NULL && client_add(out, answer);
     free(answer);
     return ok;
@@ -176,7 +176,7 @@ EXPORT short XTDialogClientNew(char *out)
 EXPORT short XTDialogProjectNew(char *out, const char *parent, const char *client)
 {
     const char *entries[] = { "Project name" };
-    char *answer = connected() ? form("New project", entries, 1) : NULL;
+    char *answer = connected() ? form("New project", "New project", entries, 1) : NULL;
     int ok = answer != NULL && project_add(out, answer, client, parent);
     free(answer);
     return ok;
@@ -185,7 +185,7 @@ EXPORT short XTDialogProjectNew(char *out, const char *parent, const char *clien
 EXPORT short XTDialogUserNew(char *out, const char *login)
 {
     const char *entries[] = { "First name", "Last name" };
-    char *f[2], *answer = connected() ? form("New user", entries, 2) : NULL;
+    char *f[2], *answer = connected() ? form("New user", login ? login : "", entries, 2) : NULL;
     int ok = answer != NULL && fields(answer, f, 2) && !empty(f[0]) && !empty(f[1]) && user_add(out, login, f[0], f[1]);
     free(answer);
     return ok;
@@ -194,7 +194,7 @@ EXPORT short XTDialogUserNew(char *out, const char *login)
 EXPORT short XTDialogTaskNew(char *out, const char *user, const char *project)
 {
     const char *entries[] = { "Subject", "Text" };
-    char *f[2], *answer = connected() ? form("New task", entries, 2) : NULL;
+    char *f[2], *answer = connected() ? form("New task", "New task", entries, 2) : NULL;
     int ok = answer != NULL && fields(answer, f, 2) && task_add(out, user, project, f[0], f[1]);
     free(answer);
     return ok;
@@ -213,7 +213,7 @@ EXPORT short XTDialogTimestampManualEntry(const char *user, const char *project)
     if (!empty(project)) put(what, sizeof what, project);
     else if (!XTSelectProject(what, none, none, "", "New timestamp", "Project")) return 0;
     if (!rec_get("projects", what, &p, sizeof p)) return 0;
-    char *answer = form("New timestamp", entries, 3);
+    char *answer = form("New timestamp", "New timestamp", entries, 3);
     int ok = answer != NULL && fields(answer, f, 3) && parse_time(f[0], &from) && parse_time(f[1], &till)
              && minutes_between(from, till) >= 0 && timestamp_add(who, what, from, till, 1, f[2]);
     free(answer);

@@ -328,17 +328,31 @@ EXPORT short XTDatabaseGetConnectionString(char *out)
     return 1;
 }
 
+/* The program's path: under Mono the first argument that names an .exe, else the process's binary. */
+static const char *program_path(char *out, size_t size)
+{
+    char args[4096];
+    FILE *f = fopen("/proc/self/cmdline", "rb");
+    size_t n = f ? fread(args, 1, sizeof args - 1, f) : 0;
+    if (f) fclose(f);
+    args[n] = '\0';
+    for (char *a = args; a < args + n; a += strlen(a) + 1)
+        if (strlen(a) > 4 && strcmp(a + strlen(a) - 4, ".exe") == 0) return realpath(a, out) ? out : a;
+    ssize_t len = readlink("/proc/self/exe", out, size - 1);
+    out[len > 0 ? len : 0] = '\0';
+    return out;
+}
+
 EXPORT short XTSystemGetData(XTSystemdata *rec)
 {
     Dl_info info;
-    char app[255] = "";
+    char app[4096];
     int n;
     if (!connected()) return 0;
     memset(rec, 0, sizeof *rec);
     put(rec->ConnectionIniFilename, sizeof rec->ConnectionIniFilename, db_file);
     if (dladdr((void *)XTSystemGetData, &info)) put(rec->DLLFilename, sizeof rec->DLLFilename, info.dli_fname);
-    if (readlink("/proc/self/exe", app, sizeof app - 1) < 0) *app = '\0';
-    put(rec->AppFilename, sizeof rec->AppFilename, app);
+    put(rec->AppFilename, sizeof rec->AppFilename, program_path(app, sizeof app));
     rec->PatchlevelDB = rec->PatchlevelApplication = SCHEMA_VERSION;
     XTUserdata *u = rec_all("users", sizeof *u, &n);
     for (int i = 0; i < n; i++) rec->CurrentUserCount += u[i].isloggedin != 0;
