@@ -70,15 +70,6 @@ static char *form(const char *title, const char *text, const char **entries, int
     return zenity(args);
 }
 
-/* An --entry dialog filled with value; the new value, or NULL on Cancel or when it is empty. */
-static char *entry(const char *title, const char *label, const char *value)
-{
-    const char *args[] = { "--entry", "--title", title, "--text", label, "--entry-text", value, NULL };
-    char *answer = zenity(args);
-    if (answer != NULL && *answer == '\0') { free(answer); return NULL; }
-    return answer;
-}
-
 /* A --list of GUID and name (the GUID column hidden); the chosen GUID goes into out. */
 static int choose(char *out, const char **rows, int count, const char *title, const char *text)
 {
@@ -222,55 +213,50 @@ EXPORT short XTDialogTimestampManualEntry(const char *user, const char *project)
 
 /* ---- edits: one field each, saved under the SetData rules ---- */
 
+/* Reads the record and asks for a new value of field in an --entry dialog; 0 on Cancel, or when
+ * a required field is left empty. */
+static int edit(const char *table, const char *guid, void *rec, int size, char *field, size_t field_size,
+                const char *title, const char *label, int required)
+{
+    if (!rec_get(table, guid, rec, size)) return 0;
+    const char *args[] = { "--entry", "--title", title, "--text", label, "--entry-text", field, NULL };
+    char *answer = zenity(args);
+    int ok = answer != NULL && (!required || *answer != '\0');
+    if (ok) put(field, field_size, answer);
+    free(answer);
+    return ok;
+}
+
 EXPORT short XTDialogClientEdit(const char *guid)
 {
     XTClientdata c;
-    char *answer;
-    if (!rec_get("clients", guid, &c, sizeof c) || !(answer = entry("Edit client", "Client name", c.clientname))) return 0;
-    put(c.clientname, sizeof c.clientname, answer);
-    free(answer);
-    return client_set(&c);
+    return edit("clients", guid, &c, sizeof c, c.clientname, sizeof c.clientname, "Edit client", "Client name", 1)
+           && client_set(&c);
 }
 
 EXPORT short XTDialogProjectEdit(const char *guid)
 {
     XTProjectdata p;
-    char *answer;
-    if (!rec_get("projects", guid, &p, sizeof p) || !(answer = entry("Edit project", "Project name", p.projectname))) return 0;
-    put(p.projectname, sizeof p.projectname, answer);
-    free(answer);
-    return project_set(&p);
+    return edit("projects", guid, &p, sizeof p, p.projectname, sizeof p.projectname, "Edit project", "Project name", 1)
+           && project_set(&p);
 }
 
 EXPORT short XTDialogUserEdit(const char *guid)
 {
     XTUserdata u;
-    char *answer;
-    if (!rec_get("users", guid, &u, sizeof u) || !(answer = entry("Edit user", "Login name", u.loginname))) return 0;
-    put(u.loginname, sizeof u.loginname, answer);
-    free(answer);
-    return user_set(&u);
+    return edit("users", guid, &u, sizeof u, u.loginname, sizeof u.loginname, "Edit user", "Login name", 1)
+           && user_set(&u);
 }
 
 EXPORT short XTDialogTaskEdit(const char *guid)
 {
     XTTododata k;
-    char *answer;
-    if (!rec_get("tasks", guid, &k, sizeof k) || !(answer = entry("Edit task", "Subject", k.subject))) return 0;
-    put(k.subject, sizeof k.subject, answer);
-    free(answer);
-    return task_set(&k);
+    return edit("tasks", guid, &k, sizeof k, k.subject, sizeof k.subject, "Edit task", "Subject", 1) && task_set(&k);
 }
 
-/* The comment may be empty, so this one asks zenity itself rather than through entry(). */
 EXPORT short XTDialogTimestampEdit(const char *guid)
 {
     XTTimestampdata ts;
-    if (!rec_get("times", guid, &ts, sizeof ts)) return 0;
-    const char *args[] = { "--entry", "--title", "Edit timestamp", "--text", "Comment", "--entry-text", ts.comment, NULL };
-    char *answer = zenity(args);
-    if (answer == NULL) return 0;
-    put(ts.comment, sizeof ts.comment, answer);
-    free(answer);
-    return timestamp_set(&ts);
+    return edit("times", guid, &ts, sizeof ts, ts.comment, sizeof ts.comment, "Edit timestamp", "Comment", 0)
+           && timestamp_set(&ts);
 }

@@ -709,6 +709,18 @@ static int projectnumber_of(const void *r) { return atoi(((const XTProjectdata *
 static int persnr_of(const void *r) { return ((const XTUserdata *)r)->persnr; }
 static int todonumber_of(const void *r) { return ((const XTTododata *)r)->todonumber; }
 
+/* Stamps a new record with its creator and dates, stores it and hands out its GUID. */
+static int add_record(const char *table, void *rec, int size, char *creator, SYSTEMTIME *created,
+                      SYSTEMTIME *changed, char *guid)
+{
+    put(creator, GUID_LENGTH, current_user);
+    now(created);
+    *changed = *created;
+    if (!rec_put(table, rec, size)) return 0;
+    put(guid, GUID_LENGTH, rec);
+    return 1;
+}
+
 int client_add(char *guid, const char *name)
 {
     XTClientdata c = { 0 };
@@ -717,12 +729,7 @@ int client_add(char *guid, const char *name)
     put(c.clientname, sizeof c.clientname, name);
     c.clientid = next_number("clients", sizeof c, clientid_of);
     c.active = 1;
-    put(c.creator_nr, sizeof c.creator_nr, current_user);
-    now(&c.datecreated);
-    c.lastchange = c.datecreated;
-    if (!rec_put("clients", &c, sizeof c)) return 0;
-    put(guid, GUID_LENGTH, c.client_nr);
-    return 1;
+    return add_record("clients", &c, sizeof c, c.creator_nr, &c.datecreated, &c.lastchange, guid);
 }
 
 int project_add(char *guid, const char *name, const char *client, const char *parent)
@@ -737,12 +744,7 @@ int project_add(char *guid, const char *name, const char *client, const char *pa
     put(p.client_nr, sizeof p.client_nr, client);
     put(p.parent_project_nr, sizeof p.parent_project_nr, parent);
     snprintf(p.projectnumber, sizeof p.projectnumber, "%d", next_number("projects", sizeof p, projectnumber_of));
-    put(p.creator_nr, sizeof p.creator_nr, current_user);
-    now(&p.datecreated);
-    p.lastchange = p.datecreated;
-    if (!rec_put("projects", &p, sizeof p)) return 0;
-    put(guid, GUID_LENGTH, p.project_nr);
-    return 1;
+    return add_record("projects", &p, sizeof p, p.creator_nr, &p.datecreated, &p.lastchange, guid);
 }
 
 int user_add(char *guid, const char *login, const char *first, const char *last)
@@ -755,12 +757,7 @@ int user_add(char *guid, const char *login, const char *first, const char *last)
     put(u.lastname, sizeof u.lastname, last);
     u.persnr = next_number("users", sizeof u, persnr_of);
     u.active = 1;
-    put(u.creator_nr, sizeof u.creator_nr, current_user);
-    now(&u.datecreated);
-    u.lastchange = u.datecreated;
-    if (!rec_put("users", &u, sizeof u)) return 0;
-    put(guid, GUID_LENGTH, u.user_nr);
-    return 1;
+    return add_record("users", &u, sizeof u, u.creator_nr, &u.datecreated, &u.lastchange, guid);
 }
 
 int task_add(char *guid, const char *user, const char *project, const char *subject, const char *text)
@@ -775,12 +772,7 @@ int task_add(char *guid, const char *user, const char *project, const char *subj
     put(k.user_nr, sizeof k.user_nr, user);
     put(k.project_nr, sizeof k.project_nr, project);
     k.todonumber = next_number("tasks", sizeof k, todonumber_of);
-    put(k.creator_nr, sizeof k.creator_nr, current_user);
-    now(&k.datecreated);
-    k.lastchange = k.datecreated;
-    if (!rec_put("tasks", &k, sizeof k)) return 0;
-    put(guid, GUID_LENGTH, k.todo_nr);
-    return 1;
+    return add_record("tasks", &k, sizeof k, k.creator_nr, &k.datecreated, &k.lastchange, guid);
 }
 
 int timestamp_add(const char *user, const char *project, SYSTEMTIME from, SYSTEMTIME till, int manual,
@@ -823,12 +815,7 @@ EXPORT short XTClientContactAdd(char *guid, const char *client, const char *last
     put(k.description, sizeof k.description, description);
     k.contacttype = type;
     k.active = 1;
-    put(k.creator_nr, sizeof k.creator_nr, current_user);
-    now(&k.datecreated);
-    k.lastchange = k.datecreated;
-    if (!rec_put("contacts", &k, sizeof k)) return 0;
-    put(guid, GUID_LENGTH, k.contact_nr);
-    return 1;
+    return add_record("contacts", &k, sizeof k, k.creator_nr, &k.datecreated, &k.lastchange, guid);
 }
 
 EXPORT short XTClientDelete(const char *guid) { return rec_delete("clients", guid); }
