@@ -319,9 +319,18 @@ Public Class FormMain
         End If
     End Sub
 
+    '// Selecting a tab reloads its list. Mono raises a tab page's Enter at every focus change
+    '// inside the page, which reloaded the list under a selection before its buttons could use it.
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        If TabControl1.SelectedTab Is tsClients Then btnGetClients_Click(sender, e)
+        If TabControl1.SelectedTab Is tsProjects Then btnGetProjects_Click(sender, e)
+        If TabControl1.SelectedTab Is tsUsers Then btnGetUsers_Click(sender, e)
+        If TabControl1.SelectedTab Is tsTimestamps Then btnGetTimes_Click(sender, e)
+    End Sub
+
     '// Read all clients, split returned stringlist and display in listview
-    Private Sub btnGetClients_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetClients.Click, tsClients.Enter
-        ' Also runs when the Clients tab is entered, so each visit reloads the list. The list is
+    Private Sub btnGetClients_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetClients.Click
+        ' Also runs when the Clients tab is selected, so each visit reloads the list. The list is
         ' cleared first so that reloading never duplicates rows.
         Dim Returnstring As StringBuilder
         Dim stringList As New List(Of String)
@@ -349,7 +358,7 @@ Public Class FormMain
     End Sub
 
     '// Read all projects, split returned stringlist and display in listview
-    Private Sub btnGetProjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetProjects.Click, tsProjects.Enter
+    Private Sub btnGetProjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetProjects.Click
         Dim Returnstring As StringBuilder
         Dim stringList As New List(Of String)
         Dim line As String
@@ -373,7 +382,7 @@ Public Class FormMain
     End Sub
 
     '// Read all users, split returned stringlist and display in listview
-    Private Sub btnGetUsers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetUsers.Click, tsUsers.Enter
+    Private Sub btnGetUsers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetUsers.Click
         Dim Returnstring As StringBuilder
         Dim stringList As New List(Of String)
         Dim line As String
@@ -398,7 +407,7 @@ Public Class FormMain
     End Sub
 
     '// Read all timestamps, split returned stringlist and display in listview
-    Private Sub btnGetTimes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetTimes.Click, tsTimestamps.Enter
+    Private Sub btnGetTimes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetTimes.Click
         Dim Returnstring As StringBuilder
         Dim stringList As New List(Of String)
         Dim line As String

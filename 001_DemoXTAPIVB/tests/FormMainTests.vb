@@ -164,10 +164,9 @@ Public Class FormMainTests
         Assert.AreEqual("Alpha", project.projectname)
     End Sub
 
-    <Test> Public Sub UsersAreListedWithDetails()
-        Click("btnGetUsers")
-        CollectionAssert.AreEqual({"1 System"}, Rows("lvUsers"))
+    <Test> Public Sub UsersAreListedWhenTheirTabIsSelected()
         Choose("lvUsers", "System")
+        CollectionAssert.AreEqual({"1 System"}, Rows("lvUsers"))
         Assert.AreEqual("User name = XTADMIN" & vbCrLf & "Pers.No. = 1", Find(Of TextBox)("memuserdata").Text)
     End Sub
 

@@ -80,6 +80,7 @@ Public MustInherit Class FormTest
     Protected Sub Click(name As String)
         Dim button = Find(Of Button)(name)
         Reach(button)
+        button.Focus()
         button.PerformClick()
         Pump()
     End Sub
@@ -93,6 +94,7 @@ Public MustInherit Class FormTest
     Protected Function Choose(list As String, text As String) As String
         Dim view = Find(Of ListView)(list)
         Reach(view)
+        view.Focus()
         Dim item = view.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.Contains(text))
         item.Selected = True
         Pump()

@@ -430,6 +430,7 @@ namespace DemoXTAPIVCSApplication {
             this.TabControl.SelectedIndex = 0;
             this.TabControl.Size = new System.Drawing.Size(629, 471);
             this.TabControl.TabIndex = 19;
+            this.TabControl.SelectedIndexChanged += new System.EventHandler(this.TabControl_SelectedIndexChanged);
             //
             //tsClients
             //
@@ -443,7 +444,6 @@ namespace DemoXTAPIVCSApplication {
             this.tsClients.TabIndex = 0;
             this.tsClients.Text = "Clients";
             this.tsClients.UseVisualStyleBackColor = true;
-            this.tsClients.Enter += new System.EventHandler(this.btnGetClients_Click);
             //
             //gbClientdata
             //
@@ -571,7 +571,6 @@ namespace DemoXTAPIVCSApplication {
             this.tsProjects.TabIndex = 1;
             this.tsProjects.Text = "Projects";
             this.tsProjects.UseVisualStyleBackColor = true;
-            this.tsProjects.Enter += new System.EventHandler(this.btnGetProjects_Click);
             //
             //gbProjectdata
             //
@@ -688,7 +687,6 @@ namespace DemoXTAPIVCSApplication {
             this.tsUsers.TabIndex = 3;
             this.tsUsers.Text = "Users";
             this.tsUsers.UseVisualStyleBackColor = true;
-            this.tsUsers.Enter += new System.EventHandler(this.btnGetUsers_Click);
             //
             //gbUserdata
             //
@@ -805,7 +803,6 @@ namespace DemoXTAPIVCSApplication {
             this.tsTimestamps.TabIndex = 5;
             this.tsTimestamps.Text = "Times";
             this.tsTimestamps.UseVisualStyleBackColor = true;
-            this.tsTimestamps.Enter += new System.EventHandler(this.btnGetTimes_Click);
             //
             //FlowLayoutPanel4
             //
@@ -911,7 +908,6 @@ namespace DemoXTAPIVCSApplication {
             this.tsTasks.TabIndex = 6;
             this.tsTasks.Text = "Tasks";
             this.tsTasks.UseVisualStyleBackColor = true;
-            this.tsTasks.Enter += new System.EventHandler(this.btnGetTasks_Click);
             //
             //flowLayoutPanel5
             //

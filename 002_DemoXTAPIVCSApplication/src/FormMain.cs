@@ -202,6 +202,18 @@ namespace DemoXTAPIVCSApplication {
 
         #region "Reading of data"
         /// <summary>
+        /// Selecting a tab reloads its list. Mono raises a tab page's Enter at every focus change
+        /// inside the page, which reloaded the list under a selection before its buttons could use it.
+        /// </summary>
+        private void TabControl_SelectedIndexChanged(object sender, System.EventArgs e) {
+            if (TabControl.SelectedTab == tsClients) btnGetClients_Click(sender, e);
+            if (TabControl.SelectedTab == tsProjects) btnGetProjects_Click(sender, e);
+            if (TabControl.SelectedTab == tsUsers) btnGetUsers_Click(sender, e);
+            if (TabControl.SelectedTab == tsTimestamps) btnGetTimes_Click(sender, e);
+            if (TabControl.SelectedTab == tsTasks) btnGetTasks_Click(sender, e);
+        }
+
+        /// <summary>
         /// Every list keeps the record GUID, token 1, as the item Text. All the detail, edit,
         /// delete and task handlers read SelectedItems[0].Text back as that key, so the first
         /// column must stay the GUID.

@@ -171,10 +171,9 @@ namespace DemoXTAPIVCSApplication {
             Assert.AreEqual(0, Project(guid).blinking);
         }
 
-        [Test] public void UsersAreListedWithDetails() {
-            Click("btnGetUsers");
-            CollectionAssert.AreEqual(new[] { "1 System" }, Rows("lvUsers"));
+        [Test] public void UsersAreListedWhenTheirTabIsSelected() {
             Choose("lvUsers", "System");
+            CollectionAssert.AreEqual(new[] { "1 System" }, Rows("lvUsers"));
             Assert.AreEqual("User name = XTADMIN" + Environment.NewLine + "Pers.No. = 1", Find<TextBox>("memuserdata").Text);
         }
 

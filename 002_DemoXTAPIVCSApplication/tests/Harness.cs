@@ -73,6 +73,7 @@ namespace DemoXTAPIVCSApplication {
         protected void Click(string name) {
             var button = Find<Button>(name);
             Reach(button);
+            button.Focus();
             button.PerformClick();
             Pump();
         }
@@ -86,6 +87,7 @@ namespace DemoXTAPIVCSApplication {
         protected string Choose(string list, string text) {
             var view = Find<ListView>(list);
             Reach(view);
+            view.Focus();
             var item = view.Items.Cast<ListViewItem>().First(i => i.SubItems[1].Text.Contains(text));
             item.Selected = true;
             Pump();
