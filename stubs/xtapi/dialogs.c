@@ -18,21 +18,23 @@ extern char **environ;
  * without the last line break, malloc'ed, or NULL on Cancel. */
 static char *zenity(const char **args)
 {
-    const char *argv[4096] = { "zenity" };
-    int fd[2], status, n = 1;
+    int fd[2], status, n = 0;
     size_t len = 0;
     char *out = malloc(1), chunk[4096];
     ssize_t got;
     pid_t pid;
     posix_spawn_file_actions_t actions;
 
-    for (; args[n - 1] != NULL && n < 4095; n++) argv[n] = args[n - 1];
-    argv[n] = NULL;
-    if (pipe2(fd, O_CLOEXEC) != 0) { free(out); return NULL; }
+    while (args[n] != NULL) n++;
+    const char **argv = calloc(n + 2, sizeof *argv);
+    argv[0] = "zenity";
+    memcpy(argv + 1, args, n * sizeof *argv);
+    if (pipe2(fd, O_CLOEXEC) != 0) { free(argv); free(out); return NULL; }
     posix_spawn_file_actions_init(&actions);
     posix_spawn_file_actions_adddup2(&actions, fd[1], 1);
     int failed = posix_spawnp(&pid, "zenity", &actions, NULL, (char **)argv, environ);
     posix_spawn_file_actions_destroy(&actions);
+    free(argv);
     close(fd[1]);
     while (!failed && ((got = read(fd[0], chunk, sizeof chunk)) > 0 || (got < 0 && errno == EINTR)))
         if (got > 0) {
