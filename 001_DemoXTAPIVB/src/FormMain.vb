@@ -339,6 +339,7 @@ Public Class FormMain
 
         '// Clear listview
         lvClients.Items.Clear()
+        lvClients_SelectedIndexChanged(sender, e) ' Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
 
         'Read list and split stringlist to listview-collection
         If XTClientGetList(Returnstring) Then
@@ -366,6 +367,7 @@ Public Class FormMain
 
         '// Clear listview
         lvProjects.Items.Clear()
+        lvClients_SelectedIndexChanged(sender, e) ' Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
 
         'Read list and split stringlist to listview-collection
         If XTProjectGetList(Returnstring, "", "", "") Then
@@ -390,6 +392,7 @@ Public Class FormMain
 
         '// Clear listview
         lvUsers.Items.Clear()
+        lvClients_SelectedIndexChanged(sender, e) ' Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
 
         'Read list and split stringlist to listview-collection
         If XTUserGetList(Returnstring) Then
@@ -416,6 +419,7 @@ Public Class FormMain
 
         '// Clear listview
         lvTimes.Items.Clear()
+        lvClients_SelectedIndexChanged(sender, e) ' Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
 
         'Read list and split stringlist to listview-collection
         If XTTimestampGetList(Returnstring, "", "", "", "", -1, dtStart, dtEnd) Then

@@ -105,6 +105,8 @@ Public Class FormMainTests
         Box("Yes")
         Click("btnClientDelete")
         CollectionAssert.IsEmpty(Rows("lvClients"))
+        Assert.IsFalse(Find(Of Button)("btnClientDelete").Enabled Or Find(Of Button)("btnClientEdit").Enabled)
+        Assert.AreEqual("", Find(Of TextBox)("memClientdata").Text)
     End Sub
 
     <Test> Public Sub DeleteAnsweredNoKeepsTheClient()

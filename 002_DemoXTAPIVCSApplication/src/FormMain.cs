@@ -221,9 +221,9 @@ namespace DemoXTAPIVCSApplication {
         private void btnGetClients_Click(object sender, System.EventArgs e) { //GetClients as >LIST<
             System.Text.StringBuilder ClientList = new System.Text.StringBuilder(100000);
             System.Collections.Generic.List<string> Clients = new System.Collections.Generic.List<string>();
-            // The list is cleared before the call, so a failed call leaves it empty and skips
-            // DisplayStatus.
+            // The list is cleared before the call, so a failed call leaves it empty.
             lvClients.Items.Clear();
+            lvClients_SelectedIndexChanged(sender, e); // Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
             if (XTAPI.XTClientGetList(ref ClientList) != 0) { //Get Clientdata
                 Clients = XTAPI.XTBuildStringlistFromString(ClientList.ToString()); //Build the list for displaying
                 foreach (var Client in Clients) {
@@ -239,6 +239,7 @@ namespace DemoXTAPIVCSApplication {
             System.Text.StringBuilder ProjectList = new System.Text.StringBuilder(1000000);
             System.Collections.Generic.List<string> Projects = new System.Collections.Generic.List<string>();
             lvProjects.Items.Clear();
+            lvClients_SelectedIndexChanged(sender, e); // Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
             if (XTAPI.XTProjectGetList(ref ProjectList, "", "", "") != 0) { //Get Projects
                 // The same token layout as clients applies: GUID first, then the name.
                 Projects = XTAPI.XTBuildStringlistFromString(ProjectList.ToString()); //Build the list for displaying
@@ -255,6 +256,7 @@ namespace DemoXTAPIVCSApplication {
             System.Text.StringBuilder UserList = new System.Text.StringBuilder(1000000);
             System.Collections.Generic.List<string> Users = new System.Collections.Generic.List<string>();
             lvUsers.Items.Clear();
+            lvClients_SelectedIndexChanged(sender, e); // Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
             if (XTAPI.XTUserGetList(ref UserList) != 0) { //Get Users
                 Users = XTAPI.XTBuildStringlistFromString(UserList.ToString()); //Build the list for displaying
                 foreach (var User in Users) {
@@ -273,6 +275,7 @@ namespace DemoXTAPIVCSApplication {
             XTAPI.SYSTEMTIME st; XTAPI.SYSTEMTIME ft;
             st = default(XTAPI.SYSTEMTIME); ft = default(XTAPI.SYSTEMTIME); //For demo we initialize with zero
             lvTimes.Items.Clear();
+            lvClients_SelectedIndexChanged(sender, e); // Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
             if (XTAPI.XTTimestampGetList(ref TimestampList, "", "", "", "", -1, st, ft) != 0) { //Get Timestamps
                 Timestamps = XTAPI.XTBuildStringlistFromString(TimestampList.ToString()); //Build the list for displaying
                 foreach (var Timestamp in Timestamps) {
@@ -292,6 +295,7 @@ namespace DemoXTAPIVCSApplication {
             XTAPI.SYSTEMTIME st; XTAPI.SYSTEMTIME ft;
             st = default(XTAPI.SYSTEMTIME); ft = default(XTAPI.SYSTEMTIME); //For demo we initialize with zero
             lvTasks.Items.Clear();
+            lvClients_SelectedIndexChanged(sender, e); // Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
             if (XTAPI.XTTaskGetList(ref TaskList, "", "", "", -1, st, ft) != 0) { //Get tasks
                 Tasks = XTAPI.XTBuildStringlistFromString(TaskList.ToString()); //Build the list for displaying
                 foreach (var Task in Tasks) {

@@ -107,6 +107,8 @@ namespace DemoXTAPIVCSApplication {
             Box("Yes");
             Click("btnClientDelete");
             CollectionAssert.IsEmpty(Rows("lvClients"));
+            Assert.IsFalse(Find<Button>("btnClientDelete").Enabled || Find<Button>("btnClientEdit").Enabled);
+            Assert.AreEqual("", Find<TextBox>("memClientdata").Text);
         }
 
         [Test] public void DeleteAnsweredNoKeepsTheClient() {
