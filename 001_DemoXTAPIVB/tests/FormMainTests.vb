@@ -195,8 +195,11 @@ Public Class FormMainTests
     End Sub
 
     <Test> Public Sub NewEditAndDeleteTimestamp()
-        Login()
-        NewTimestamp(NewProject("Alpha"))
+        Dim project = NewProject("Alpha")
+        Click("btnGetUsers")
+        Zenity(Choose("lvUsers", "System"), project, "2026-01-05 08:00|2026-01-05 09:30|Meeting")
+        Click("btnTimestampNew")
+        Choose("lvTimes", "2026-01-05 08:00")
         Zenity("Workshop")
         Click("btnTimestampEdit")
         Choose("lvTimes", "08:00")

@@ -202,6 +202,7 @@ EXPORT short XTDialogTimestampManualEntry(const char *user, const char *project)
     SYSTEMTIME from, till;
 
     put(who, sizeof who, empty(user) ? current_user : user);
+    if (empty(who) && !XTSelectUser(who, "", "New timestamp", "User")) return 0;
     if (!rec_get("users", who, &u, sizeof u)) return 0;
     if (!empty(project)) put(what, sizeof what, project);
     else if (!XTSelectProject(what, none, none, "", "New timestamp", "Project")) return 0;
