@@ -22,7 +22,7 @@ Public Class FormMainTests
         Return admin
     End Function
 
-    ''' <summary>A manual timestamp of 90 minutes on project, for the logged-in user.</summary>
+    ''' <summary>A manual timestamp of 90 minutes on project, for the logged-in user or the one answered before.</summary>
     Private Function NewTimestamp(project As String) As String
         Zenity(project, "2026-01-05 08:00|2026-01-05 09:30|Meeting")
         Click("btnTimestampNew")
@@ -197,9 +197,8 @@ Public Class FormMainTests
     <Test> Public Sub NewEditAndDeleteTimestamp()
         Dim project = NewProject("Alpha")
         Click("btnGetUsers")
-        Zenity(Choose("lvUsers", "System"), project, "2026-01-05 08:00|2026-01-05 09:30|Meeting")
-        Click("btnTimestampNew")
-        Choose("lvTimes", "2026-01-05 08:00")
+        Zenity(Choose("lvUsers", "System"))
+        NewTimestamp(project)
         Zenity("Workshop")
         Click("btnTimestampEdit")
         Choose("lvTimes", "08:00")
