@@ -411,7 +411,7 @@ Public Class FormMain
 
     '// Read all timestamps, split returned stringlist and display in listview
     Private Sub btnGetTimes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetTimes.Click
-        Dim Returnstring As StringBuilder
+        Dim Returnstring As IntPtr
         Dim stringList As New List(Of String)
         Dim line As String
         Dim lvItem As ListViewItem
@@ -423,7 +423,7 @@ Public Class FormMain
 
         'Read list and split stringlist to listview-collection
         If XTTimestampGetList(Returnstring, "", "", "", "", -1, dtStart, dtEnd) Then
-            stringList = XTBuildStringlistFromString(Returnstring.ToString)
+            stringList = XTBuildStringlistFromString(Marshal.PtrToStringAnsi(Returnstring))
             For Each line In stringList
                 '1=timestampguid;2=projectguid;3=userguid;4=clientguid;5=startzeit;6=endzeit;7=minutesneeded
                 lvItem = New ListViewItem(XTGetToken(line, 1, ";"), 0)

@@ -219,14 +219,14 @@ Public Module xtapi
     Public Function XTGetRevision() As Integer
     End Function
     <DllImport(XTAPIDLLName, entrypoint:="XTGetVersion")> _
-    Public Function XTGetVersion(ByVal lpszVersion As System.Text.StringBuilder)
+    Public Function XTGetVersion(ByVal lpszVersion As System.Text.StringBuilder) As Short
     End Function
     ''' <summary>
     ''' lpszGUID receives the new GUID as text. Give it a capacity of at least GUID_LENGTH so the 38
     ''' characters and the null fit.
     ''' </summary>
     <DllImport(XTAPIDLLName, entrypoint:="XTCreateGUID")> _
-    Public Function XTCreateGUID(ByVal lpszGUID As System.Text.StringBuilder)
+    Public Function XTCreateGUID(ByVal lpszGUID As System.Text.StringBuilder) As Short
     End Function
     ''' <summary>
     ''' On return lpszUser_nr holds a user GUID, so create it with a capacity of GUID_LENGTH or
@@ -397,7 +397,7 @@ Public Module xtapi
     <DllImport(XTAPIDLLName, entrypoint:="XTStringToSystemtime")> _
     Public Sub XTStringToSystemtime _
         (ByVal szDatetime As String, _
-         ByVal datetime As SYSTEMTIME)
+         ByRef datetime As SYSTEMTIME)
     End Sub
     ''' <summary>
     ''' The SYSTEMTIME goes by value as its 16 bytes. The text comes back in lpszDatetime, whose
@@ -424,7 +424,7 @@ Public Module xtapi
     ByRef datetime As SYSTEMTIME)
     End Sub
     ''' <summary>
-    ''' The R forms pass the structure's address instead of its 16 bytes. The result string still
+    ''' These R forms pass the structure's address instead of its 16 bytes. The result string still
     ''' needs a buffer sized by the caller.
     ''' </summary>
     <DllImport(XTAPIDLLName, entrypoint:="XTSystemtimeToDateTimeStringR")> _
@@ -534,11 +534,11 @@ Public Module xtapi
     ''' <summary>
     ''' The filters come in the order user, client, project, task, state, from, till.
     ''' XTTimestampPrintList, XTTimestampExportList and XTCalcTotalMinutes take the same filters in
-    ''' the same order.
+    ''' the same order. The list comes back as the library's own pointer, for XTFreeString to release.
     ''' </summary>
     <DllImport(XTAPIDLLName, entrypoint:="XTTimestampGetList")> _
     Public Function XTTimestampGetList _
-          (ByRef lpszTimestamplist As System.Text.StringBuilder, _
+          (ByRef lpszTimestamplist As IntPtr, _
            ByVal szUser_nr As String, _
            ByVal szClient_nr As String, _
            ByVal szProject_nr As String, _
@@ -559,7 +559,7 @@ Public Function XTProjecttypeGetList _
 
     '------------
     <DllImport("xtapi.dll", entrypoint:="XTFreeString")> _
-    Public Sub XTFreeString(ByRef lpszList As System.Text.StringBuilder)
+    Public Sub XTFreeString(ByRef lpszList As IntPtr)
     End Sub
 
     'Reporting
@@ -808,7 +808,7 @@ Public Function XTProjecttypeGetList _
     <DllImport("ole32.dll", entrypoint:="CoTaskMemFree", _
        CharSet:=CharSet.Ansi, SetLastError:=True, _
    ExactSpelling:=True)> _
-    Public Sub CoTaskMemFree(ByVal pv As Long)
+    Public Sub CoTaskMemFree(ByVal pv As IntPtr)
     End Sub
 
     'Helper procedures

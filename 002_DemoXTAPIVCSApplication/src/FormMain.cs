@@ -270,14 +270,15 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnGetTimes_Click(object sender, System.EventArgs e) { //GetTimestamps as >LIST<
-            System.Text.StringBuilder TimestampList = new System.Text.StringBuilder(10000000);
+            System.IntPtr TimestampList = System.IntPtr.Zero;
             System.Collections.Generic.List<string> Timestamps = new System.Collections.Generic.List<string>();
             XTAPI.SYSTEMTIME st; XTAPI.SYSTEMTIME ft;
             st = default(XTAPI.SYSTEMTIME); ft = default(XTAPI.SYSTEMTIME); //For demo we initialize with zero
             lvTimes.Items.Clear();
             lvClients_SelectedIndexChanged(sender, e); // Mono's Items.Clear() raises no SelectedIndexChanged, Windows does
             if (XTAPI.XTTimestampGetList(ref TimestampList, "", "", "", "", -1, st, ft) != 0) { //Get Timestamps
-                Timestamps = XTAPI.XTBuildStringlistFromString(TimestampList.ToString()); //Build the list for displaying
+                Timestamps = XTAPI.XTBuildStringlistFromString(System.Runtime.InteropServices.Marshal.PtrToStringAnsi(TimestampList)); //Build the list for displaying
+                XTAPI.XTFreeString(ref TimestampList); //The list is the DLL's own text
                 foreach (var Timestamp in Timestamps) {
                     ListViewItem Item = new ListViewItem(XTAPI.XTGetToken(Timestamp, 1), 0); //Return first value as GUID
                     // Token positions count from 1, so 5, 6 and 7 are the fifth to seventh fields

@@ -142,9 +142,9 @@ static void line(text *t, int *count, const char *fmt, ...)
     (*count)++;
 }
 
+/* The list for the caller to release with XTFreeString; an empty list hands back no text. */
 static int hand_over(text *t, char **out, int count)
 {
-    if (t->s == NULL) append(t, "%s", "");
     *out = t->s;
     return count;
 }
