@@ -188,7 +188,7 @@ Public Class FormMain
         ' Buffer with a capacity of 2000 characters for the connection string returned by
         ' XTDatabaseGetConnectionString.
         Dim connectionstring As New StringBuilder(2000)
-        Dim DBConnection As System.Data.OleDb.OleDbConnection
+        Dim DBConnection As System.Data.OleDb.OleDbConnection = Nothing
         Dim dbAdapter As System.Data.OleDb.OleDbDataAdapter
         Dim datasetResult As New DataSet()
         Dim selectstring As String = "select * from times"
@@ -210,6 +210,8 @@ Public Class FormMain
             dbgrSQL.DataSource = datasetResult.Tables(0)
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If DBConnection IsNot Nothing Then DBConnection.Dispose()
         End Try
 
         DisplayStatus()

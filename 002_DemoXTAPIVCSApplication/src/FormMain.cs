@@ -183,16 +183,15 @@ namespace DemoXTAPIVCSApplication {
             // and the grid keeps whatever it showed before. DisplayStatus still runs afterwards.
             try {
                 //Build OLEDB-Connection
-                System.Data.OleDb.OleDbConnection MyConnection = new System.Data.OleDb.OleDbConnection(ConnectionString);
-                System.Data.DataSet MyDataset = new System.Data.DataSet();
-                System.Data.OleDb.OleDbCommand MyCommand;
-                System.Data.OleDb.OleDbDataAdapter MyAdapter;
-                MyCommand = new System.Data.OleDb.OleDbCommand(SQLString, MyConnection);
-                MyAdapter = new System.Data.OleDb.OleDbDataAdapter(MyCommand);
-                MyConnection.Open();
-                MyAdapter.Fill(MyDataset, "times");
-                // The DataSet is new on each call, so Tables[0] is the "times" table just filled.
-                dbgrSQL.DataSource = MyDataset.Tables[0];
+                using (System.Data.OleDb.OleDbConnection MyConnection = new System.Data.OleDb.OleDbConnection(ConnectionString))
+                using (System.Data.OleDb.OleDbCommand MyCommand = new System.Data.OleDb.OleDbCommand(SQLString, MyConnection))
+                using (System.Data.OleDb.OleDbDataAdapter MyAdapter = new System.Data.OleDb.OleDbDataAdapter(MyCommand)) {
+                    System.Data.DataSet MyDataset = new System.Data.DataSet();
+                    MyConnection.Open();
+                    MyAdapter.Fill(MyDataset, "times");
+                    // The DataSet is new on each call, so Tables[0] is the "times" table just filled.
+                    dbgrSQL.DataSource = MyDataset.Tables[0];
+                }
             } catch (System.Exception ex) {
                 MessageBox.Show(ex.ToString());
             }
