@@ -266,6 +266,7 @@ Public Class FormMain
         ' InputBox returns "" both for empty input and for Cancel, so either one ends the search
         ' without calling the DLL.
         If clientnumber = "" Then Exit Sub
+        If Not Integer.TryParse(clientnumber, Nothing) Then Exit Sub
 
         If XTFindClientGUIDByNr(clientguid, clientnumber) Then
             XTClientGetName(clientname, clientguid.ToString)
@@ -296,6 +297,7 @@ Public Class FormMain
 
         usernr = InputBox("PersNr:")
         If usernr = "" Then Exit Sub
+        If Not Integer.TryParse(usernr, Nothing) Then Exit Sub
 
         If XTFindUserGUIDByNr(userguid, usernr) Then
             XTUserGetName(username, userguid.ToString, 1)
@@ -315,7 +317,7 @@ Public Class FormMain
             ' dtStart and dtEnd are passed as default SYSTEMTIME values.
             minutes = XTCalcTotalMinutes(userguid.ToString, "", "", "", -1, dtStart, dtEnd)
             ' In VB, "/" is floating-point division, so 90 minutes gives 1.5 rather than 1.
-            lbMinutesNeeded.Text = (minutes / 60).ToString & " Minuten"
+            lbMinutesNeeded.Text = (minutes / 60).ToString & " Stunden"
 
             DisplayStatus()
         End If

@@ -234,10 +234,13 @@ Public Class FormMainTests
         Assert.AreEqual("Alpha", Find(Of Label)("lbFindProjectname").Text)
     End Sub
 
-    <Test> Public Sub FindWithAnEmptyAnswerDoesNothing()
-        Box("")
+    <Test> Public Sub FindWithAnEmptyOrNonNumericAnswerDoesNothing()
+        Box("", "abc", "abc")
         Click("btnFindClient")
+        Click("btnFindClient")
+        Click("btnFindUser")
         Assert.AreEqual("Clientname", Find(Of Label)("lbFindClientname").Text)
+        Assert.AreEqual("Username", Find(Of Label)("lbFindUsername").Text)
     End Sub
 
     <Test> Public Sub CalcShowsTheHoursOfTheChosenUser()
@@ -245,7 +248,7 @@ Public Class FormMainTests
         NewTimestamp(NewProject("Alpha"))
         Zenity(user)
         Click("btnCalcTimestampTotal")
-        Assert.AreEqual((1.5).ToString() & " Minuten", Find(Of Label)("lbMinutesNeeded").Text)
+        Assert.AreEqual((1.5).ToString() & " Stunden", Find(Of Label)("lbMinutesNeeded").Text)
     End Sub
 
     <Test> Public Sub RecalcSetsProjectMinutesFromTimestamps()

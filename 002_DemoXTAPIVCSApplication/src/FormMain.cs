@@ -444,7 +444,8 @@ namespace DemoXTAPIVCSApplication {
             // An empty entry returns early. This includes a cancelled InputBox, which returns an
             // empty string.
             if (sPersNr.Equals("")) return;
-            if (XTAPI.XTFindUserGUIDByNr(UserGUID, Int32.Parse(sPersNr)) != 0) { //user pressed OK, else canceled Dialog
+            if (!Int32.TryParse(sPersNr, out int nPersNr)) return;
+            if (XTAPI.XTFindUserGUIDByNr(UserGUID, nPersNr) != 0) { //user pressed OK, else canceled Dialog
                 XTAPI.XTUserGetName(UserName, UserGUID.ToString(), 1); //Return First_Lastname                
                 lbFindUsername.Text = UserName.ToString();
                 DisplayStatus();
@@ -468,7 +469,8 @@ namespace DemoXTAPIVCSApplication {
             System.Text.StringBuilder ClientName = new System.Text.StringBuilder(255);
             System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(39);
             if (sCustomerNr.Equals("")) return;
-            if (XTAPI.XTFindClientGUIDByNr(ClientGUID, System.Int32.Parse(sCustomerNr)) != 0) { //user pressed OK, else canceled Dialog
+            if (!System.Int32.TryParse(sCustomerNr, out int nCustomerNr)) return;
+            if (XTAPI.XTFindClientGUIDByNr(ClientGUID, nCustomerNr) != 0) { //user pressed OK, else canceled Dialog
                 XTAPI.XTClientGetName(ClientName, ClientGUID.ToString());
                 lbFindClientname.Text = ClientName.ToString();
                 DisplayStatus();
@@ -484,7 +486,7 @@ namespace DemoXTAPIVCSApplication {
                 // The total is computed for the chosen user only, with all other filters left
                 // empty and both times zeroed.
                 int nMinutesNeeded = XTAPI.XTCalcTotalMinutes(UserGUID.ToString(), "", "", "", -1, st, default(XTAPI.SYSTEMTIME));
-                lbMinutesNeeded.Text = (nMinutesNeeded / 60).ToString() + " Minuten"; //As we store minutes we need to divide by 60 so display hours
+                lbMinutesNeeded.Text = (nMinutesNeeded / 60.0).ToString() + " Stunden"; //As we store minutes we need to divide by 60 so display hours
                 DisplayStatus();
             }
         }

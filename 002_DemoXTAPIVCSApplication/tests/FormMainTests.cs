@@ -237,17 +237,20 @@ namespace DemoXTAPIVCSApplication {
             Assert.AreEqual("Alpha", Find<Label>("lbFindProjectname").Text);
         }
 
-        [Test] public void FindWithAnEmptyAnswerDoesNothing() {
-            Box("");
+        [Test] public void FindWithAnEmptyOrNonNumericAnswerDoesNothing() {
+            Box("", "abc", "abc");
             Click("btnFindUser");
+            Click("btnFindUser");
+            Click("btnFindClient");
             Assert.AreEqual("Username", Find<Label>("lbFindUsername").Text);
+            Assert.AreEqual("Clientname", Find<Label>("lbFindClientname").Text);
         }
 
-        [Test] public void CalcShowsTheWholeHoursOfTheChosenUser() {
+        [Test] public void CalcShowsTheHoursOfTheChosenUser() {
             NewTimestamp(NewProject("Alpha"));
             Zenity(Admin());
             Click("btnCalcTimestampTotal");
-            Assert.AreEqual("1 Minuten", Find<Label>("lbMinutesNeeded").Text);
+            Assert.AreEqual((1.5).ToString() + " Stunden", Find<Label>("lbMinutesNeeded").Text);
         }
 
         [Test] public void RecalcSetsProjectMinutesFromTimestamps() {
