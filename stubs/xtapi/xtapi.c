@@ -142,7 +142,7 @@ static void line(text *t, int *count, const char *fmt, ...)
     (*count)++;
 }
 
-/* The list for the caller to release with XTFreeString; an empty list hands back no text. */
+/* The caller releases the list: XTFreeString, or the marshaller for a StringBuilder. An empty list hands back no text. */
 static int hand_over(text *t, char **out, int count)
 {
     *out = t->s;
