@@ -1,5 +1,5 @@
 /* Stand-in for xtapi.dll, the API DLL of the time-tracking program, which can't be had here.
- * The records are those of 001_DemoXTAPIVB/src/xtapi.2.vb, laid out as Mono marshals them
+ * The records are those of 001_DemoXTAPIVB/src/XTYPES.vb, laid out as Mono marshals them
  * (Pack 4, ByValTStr as char[N]). Data lives in an SQLite file; dialogs are plain zenity ones. */
 #ifndef XTAPI_H
 #define XTAPI_H
