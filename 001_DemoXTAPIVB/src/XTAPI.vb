@@ -548,17 +548,13 @@ Public Module xtapi
            ByVal datetill As SYSTEMTIME) As Integer
     End Function
 
-    ''' <summary>
-    ''' XTFreeString below names the DLL with a literal instead of XTAPIDLLName. Renaming the
-    ''' constant therefore leaves that one declaration pointing at the old file name.
-    ''' </summary>
     <DllImport(XTAPIDLLName, entrypoint:="XTProjecttypeGetList")> _
 Public Function XTProjecttypeGetList _
          (ByRef lpszProjecttypelist As System.Text.StringBuilder) As Integer
     End Function
 
     '------------
-    <DllImport("xtapi.dll", entrypoint:="XTFreeString")> _
+    <DllImport(XTAPIDLLName, entrypoint:="XTFreeString")> _
     Public Sub XTFreeString(ByRef lpszList As IntPtr)
     End Sub
 

@@ -66,10 +66,7 @@ Partial Module xtapi
         Public ModuleActiveProjectItems As Short 'Activate projectitems module
         Public ModuleActivePricegroups As Short 'Activate pricegroups module
         Public ModuleActiveCTI As Short 'Activate CTI module
-        ''' <summary>
-        ''' The literal 39 equals GUID_LENGTH and holds a 38-character brace GUID.
-        ''' </summary>
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=39)> Public pricetable_id_nr As String 'Pricetable, from which products can be selected for reference based prices
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=GUID_LENGTH)> Public pricetable_id_nr As String 'Pricetable, from which products can be selected for reference based prices
         ' Reserved for future enhancements
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=254)> Public reserved As String
     End Structure
