@@ -42,7 +42,7 @@ Public Class FormMain
                                           systemdata.PatchlevelApplication, _
                                           systemdata.version, _
                                           systemdata.revision, _
-                                          7, _
+                                          XTC_REVISION, _
                                           systemdata.ConnectionIniFilename)
         Else
             lbStatus.Text = "XTAPI.DLL loaded. Not connected to database."
@@ -158,11 +158,11 @@ Public Class FormMain
         ' straight to DisplayStatus, which then reports no connection.
         If XTInitialize() = 1 Then
             '// Get systemdata to check DLL-Version
-            If XTDatabaseConnect(0, 0, 1) = 1 Then
+            If XTDatabaseConnect(XTC_FALSE, XTC_FALSE, XTC_TRUE) = 1 Then
                 XTSystemGetData(systemdata)
                 ' A revision mismatch only warns. The connection stays open and loading continues.
-                If systemdata.revision <> 7 Then
-                    MessageBox.Show(String.Format("Your applications DLL structure revision number does not match the DLLs structure revision number." & vbCrLf & vbCrLf & "This application: {0}" & vbCrLf & " Revision: v{1}" & vbCrLf & vbCrLf & "XTAPI.DLL: {2}" & vbCrLf & " Revision: v{3}" & vbCrLf & vbCrLf & "This might lead to complications.", systemdata.AppFilename, 7, systemdata.DLLFilename, systemdata.revision), "DLL-Version differs", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                If systemdata.revision <> XTC_REVISION Then
+                    MessageBox.Show(String.Format("Your applications DLL structure revision number does not match the DLLs structure revision number." & vbCrLf & vbCrLf & "This application: {0}" & vbCrLf & " Revision: v{1}" & vbCrLf & vbCrLf & "XTAPI.DLL: {2}" & vbCrLf & " Revision: v{3}" & vbCrLf & vbCrLf & "This might lead to complications.", systemdata.AppFilename, XTC_REVISION, systemdata.DLLFilename, systemdata.revision), "DLL-Version differs", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 End If
 
                 ' Fills the client list and the OLE DB grid right after a successful connect.
@@ -219,13 +219,11 @@ Public Class FormMain
 
     Private Sub btnSelectUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectUser.Click
         Dim username As New StringBuilder(80)
-        ' 39 characters fit a braced GUID string: 32 hex digits, 4 hyphens and 2 braces make 38,
-        ' plus one for the terminating null.
-        Dim userguid As New StringBuilder(39)
+        Dim userguid As New StringBuilder(GUID_LENGTH)
 
         '// Show selection dialog
         If CBool(XTSelectUser(userguid, "", "", "")) Then
-            XTUserGetName(username, userguid.ToString, 1)
+            XTUserGetName(username, userguid.ToString, XTC_TRUE)
             lbSelectUsername.Text = username.ToString
             DisplayStatus()
         End If
@@ -233,7 +231,7 @@ Public Class FormMain
 
     Private Sub btnSelectClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectClient.Click
         Dim clientname As New StringBuilder(80)
-        Dim clientguid As New StringBuilder(39)
+        Dim clientguid As New StringBuilder(GUID_LENGTH)
 
         '// Show selection dialog
         If CBool(XTSelectClient(clientguid, "", "", "")) Then
@@ -245,13 +243,13 @@ Public Class FormMain
 
     Private Sub btnSelectProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectProject.Click
         Dim projectname As New StringBuilder(255)
-        Dim projectguid As New StringBuilder(39)
-        Dim clientguid As New StringBuilder(39)
-        Dim masterprojectguid As New StringBuilder(39)
+        Dim projectguid As New StringBuilder(GUID_LENGTH)
+        Dim clientguid As New StringBuilder(GUID_LENGTH)
+        Dim masterprojectguid As New StringBuilder(GUID_LENGTH)
 
         '// Show selection dialog
         If CBool(XTSelectProject(projectguid, clientguid, masterprojectguid, "", "", "")) Then
-            XTProjectGetName(projectname, projectguid.ToString, 1)
+            XTProjectGetName(projectname, projectguid.ToString, XTC_TRUE)
             lbSelectProjectname.Text = projectname.ToString
             DisplayStatus()
         End If
@@ -259,7 +257,7 @@ Public Class FormMain
 
     Private Sub btnFindClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindClient.Click
         Dim clientname As New StringBuilder(80)
-        Dim clientguid As New StringBuilder(39)
+        Dim clientguid As New StringBuilder(GUID_LENGTH)
         Dim clientnumber As String
 
         clientnumber = InputBox("Kundennummer:")
@@ -277,14 +275,14 @@ Public Class FormMain
 
     Private Sub btnFindProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindProject.Click
         Dim projectname As New StringBuilder(255)
-        Dim projectguid As New StringBuilder(39)
+        Dim projectguid As New StringBuilder(GUID_LENGTH)
         Dim projectnumber As String
 
         projectnumber = InputBox("Projektnummer:")
         If projectnumber = "" Then Exit Sub
 
         If XTFindProjectGUIDByNr(projectguid, projectnumber) Then
-            XTProjectGetName(projectname, projectguid.ToString, 1)
+            XTProjectGetName(projectname, projectguid.ToString, XTC_TRUE)
             lbFindProjectname.Text = projectname.ToString
             DisplayStatus()
         End If
@@ -292,7 +290,7 @@ Public Class FormMain
 
     Private Sub btnFindUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindUser.Click
         Dim username As New StringBuilder(80)
-        Dim userguid As New StringBuilder(39)
+        Dim userguid As New StringBuilder(GUID_LENGTH)
         Dim usernr As String
 
         usernr = InputBox("PersNr:")
@@ -300,7 +298,7 @@ Public Class FormMain
         If Not Integer.TryParse(usernr, Nothing) Then Exit Sub
 
         If XTFindUserGUIDByNr(userguid, usernr) Then
-            XTUserGetName(username, userguid.ToString, 1)
+            XTUserGetName(username, userguid.ToString, XTC_TRUE)
             lbFindUsername.Text = username.ToString
             DisplayStatus()
         End If
@@ -308,7 +306,7 @@ Public Class FormMain
 
     Private Sub btnCalcTimestampTotal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcTimestampTotal.Click
         Dim username As New StringBuilder(80)
-        Dim userguid As New StringBuilder(39)
+        Dim userguid As New StringBuilder(GUID_LENGTH)
         Dim minutes As Integer
         Dim dtStart, dtEnd As SYSTEMTIME
 
@@ -446,7 +444,7 @@ Public Class FormMain
     End Sub
 
     Private Sub btnClientNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClientNew.Click
-        Dim clientguid As New StringBuilder(39)
+        Dim clientguid As New StringBuilder(GUID_LENGTH)
 
         '// Show dialog for new client
         If CBool(XTDialogClientNew(clientguid)) = True Then
@@ -483,7 +481,7 @@ Public Class FormMain
     End Sub
 
     Private Sub btnProjectNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProjectNew.Click
-        Dim projectguid As New StringBuilder(39)
+        Dim projectguid As New StringBuilder(GUID_LENGTH)
 
         '// Show dialog for new project
         If CBool(XTDialogProjectNew(projectguid, "", "")) = True Then
@@ -509,7 +507,7 @@ Public Class FormMain
     End Sub
 
     Private Sub btnUserNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUserNew.Click
-        Dim userguid As New StringBuilder(39)
+        Dim userguid As New StringBuilder(GUID_LENGTH)
 
         '// Show dialog for new user
         If CBool(XTDialogUserNew(userguid, "NewUser")) = True Then
@@ -535,13 +533,13 @@ Public Class FormMain
     End Sub
 
     Private Sub btnLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLogin.Click
-        Dim userguid As New StringBuilder(39)
+        Dim userguid As New StringBuilder(GUID_LENGTH)
 
         '// Login
         If CBool(XTSelectUser(userguid, "", "Mitarbeiter für Login wählen", "Bitte wählen Sie einen Mitarbeiter für den Sie sich einloggen wollen.")) = True Then
             ' DisplayStatus afterwards picks up the new current user name and swaps the login and
             ' logout buttons.
-            XTLoginByUserNr(userguid.ToString, 1)
+            XTLoginByUserNr(userguid.ToString, XTC_TRUE)
 
             DisplayStatus()
         End If
@@ -561,7 +559,7 @@ Public Class FormMain
 
         ' Whatever the input boxes return, including "" from Cancel, is passed on unchanged. Only
         ' DisplayStatus shows whether the connect worked.
-        XTDatabaseConnectMSSQL(server, dbname, username, userpassword, 1, 1, 0, 1)
+        XTDatabaseConnectMSSQL(server, dbname, username, userpassword, XTC_TRUE, XTC_TRUE, XTC_FALSE, XTC_TRUE)
 
         DisplayStatus()
     End Sub
@@ -572,7 +570,7 @@ Public Class FormMain
         ' Reads the full record first, so the structure passed to XTProjectSetData keeps the
         ' stored values for every field except the two changed here.
         If XTProjectGetData(lvProjects.SelectedItems(0).Text, projectdata) Then
-            projectdata.blinking = 1
+            projectdata.blinking = XTC_TRUE
             projectdata.addtimestampmode = 2
             XTProjectSetData(projectdata)
         End If
@@ -592,7 +590,7 @@ Public Class FormMain
     End Sub
 
     Private Sub btnTimestampNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTimestampNew.Click
-        Dim guid As New StringBuilder(39)
+        Dim guid As New StringBuilder(GUID_LENGTH)
 
         '// Show dialog for new timestamp
         If CBool(XTDialogTimestampManualEntry("", "")) = True Then
@@ -618,7 +616,7 @@ Public Class FormMain
 
     '// Demonstration on how to add a contact to a selected client and update the record
     Private Sub btnClientAddContact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClientAddContact.Click
-        Dim contactguid As New StringBuilder(39)
+        Dim contactguid As New StringBuilder(GUID_LENGTH)
         Dim clientguid As String
         Dim contactdata As XTClientContactdata = Nothing
 
@@ -626,12 +624,12 @@ Public Class FormMain
 
         ' On success, contactguid receives the GUID of the new contact. That GUID is needed to
         ' fetch the record for editing.
-        If XTClientContactAdd(contactguid, clientguid, "TESTLASTNAME", "TESTFIRSTNAME", "TESTKONTAKT", 4) Then
+        If XTClientContactAdd(contactguid, clientguid, "TESTLASTNAME", "TESTFIRSTNAME", "TESTKONTAKT", XTC_ContactType_Contact) Then
 
             '// Now we have a valid contactguid and fetch contactdata to demonstrate that with XTClientContactSetData() we could change everything about this contact. To show a difference we are going to change the contactname
             If XTClientContactGetData(contactguid.ToString, contactdata) Then
                 contactdata.lastname = contactdata.lastname & " changed"
-                contactdata.contacttype = 3
+                contactdata.contacttype = XTC_ContactType_CEO
                 contactdata.title = "Dr."
 
                 ' Writes back the whole fetched record with three fields changed. The client edit

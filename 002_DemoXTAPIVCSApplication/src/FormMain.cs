@@ -39,17 +39,17 @@ namespace DemoXTAPIVCSApplication {
             //Initialize the DLL
             //Important: before anything else, call XTInitialize!!
             if (XTAPI.XTInitialize() == 1) { //If DLL has been intialized successfully
-                if (XTAPI.XTDatabaseConnect(0, 0, 0) == 1) { //Connect to Database with standard dialog
+                if (XTAPI.XTDatabaseConnect(XTAPI.XTC_FALSE, XTAPI.XTC_FALSE, XTAPI.XTC_FALSE) == 1) { //Connect to Database with standard dialog
                     XTAPI.XTSystemdata Systemdata = default(XTAPI.XTSystemdata);
                     //Get version of DLL
                     if (XTAPI.XTSystemGetData(ref Systemdata) != 0) {
-                        // 7 is the structure revision this application's struct layouts were built
+                        // XTC_REVISION is the structure revision this application's struct layouts were built
                         // for, and DisplayStatus shows it again as DLL-Header-Revision. A mismatch
                         // only warns; connecting and logging in still go on.
-                        if (Systemdata.Revision != 7) {
+                        if (Systemdata.Revision != XTAPI.XTC_REVISION) {
                             MessageBox.Show("Your applications DLL structure revision number does not match the DLLs structure revision number." + Environment.NewLine
                                 + Environment.NewLine + "This application: " + Systemdata.AppFilename + Environment.NewLine
-                                + " Revision: v" + 7 + Environment.NewLine
+                                + " Revision: v" + XTAPI.XTC_REVISION + Environment.NewLine
                                 + Environment.NewLine + "XTAPI.DLL: " + Systemdata.DLLFilename + Environment.NewLine
                                 + " Revision: v" + Systemdata.Revision + Environment.NewLine + Environment.NewLine
                                 + "This might lead to complications."
@@ -57,7 +57,7 @@ namespace DemoXTAPIVCSApplication {
                         }
                         // The clients list and direct data are loaded only after this login
                         // succeeds; otherwise they stay as they were.
-                        if (XTAPI.XTLogin("XTADMIN", 1) == 1) { //Login with same name as windows-user
+                        if (XTAPI.XTLogin("XTADMIN", XTAPI.XTC_TRUE) == 1) { //Login with same name as windows-user
                             btnGetClients_Click(btnConnect, e);
                             // ReadDirectData needs the open connection made above to obtain its
                             // connection string.
@@ -96,15 +96,15 @@ namespace DemoXTAPIVCSApplication {
                 XTAPI.XTSystemGetData(ref SystemInfo);
                 XTAPI.XTCurrentUserGetName(Username);
                 XTAPI.XTCurrentUserGetRunningProjectNr(ProjectNr);
-                XTAPI.XTProjectGetName(ProjectName, ProjectNr.ToString(), 1);
+                XTAPI.XTProjectGetName(ProjectName, ProjectNr.ToString(), XTAPI.XTC_TRUE);
                 // The placeholders are not in argument order. {9} is ProjectName but appears
-                // second in the text, and {7} is the constant 7. A new value should go at the end
+                // second in the text, and {7} is XTC_REVISION. A new value should go at the end
                 // with the next free number, not between existing arguments.
                 lbStatus.Text = string.Format("Connected to database." + Environment.NewLine + "CurrentUser = {0} | Users = {1} | MaxUsers = {2}"
                       + Environment.NewLine + "Running Project = {9} "
                       + Environment.NewLine + "PatchlevelDB = {3} | PatchlevelApplication = {4} | DLL-Version: {5} | DLL-Revision: {6} | DLL-Header-Revision: {7}"
                       + Environment.NewLine + "ConnectionIniFilename = {8}", //Display properties
-                    Username, SystemInfo.CurrentUserCount, SystemInfo.LicenceUserCount, SystemInfo.PatchlevelDB, SystemInfo.PatchlevelApplication, SystemInfo.Version, SystemInfo.Revision, 7, SystemInfo.ConnectionIniFilename, ProjectName);
+                    Username, SystemInfo.CurrentUserCount, SystemInfo.LicenceUserCount, SystemInfo.PatchlevelDB, SystemInfo.PatchlevelApplication, SystemInfo.Version, SystemInfo.Revision, XTAPI.XTC_REVISION, SystemInfo.ConnectionIniFilename, ProjectName);
             } else {
                 lbStatus.Text = "XTAPI.DLL loaded. Not connected to database.";
                 // An empty name keeps the login rule below consistent, although every button
@@ -320,7 +320,7 @@ namespace DemoXTAPIVCSApplication {
             string SQLLogin, SQLPass;
             SQLLogin = Microsoft.VisualBasic.Interaction.InputBox("Username:", "", "", -1, -1);
             SQLPass = Microsoft.VisualBasic.Interaction.InputBox("Password:", "", "", -1, -1);
-            XTAPI.XTDatabaseConnectMSSQL(SQLServer, SQLDatabase, SQLLogin, SQLPass, 1, 1, 0, 1);
+            XTAPI.XTDatabaseConnectMSSQL(SQLServer, SQLDatabase, SQLLogin, SQLPass, XTAPI.XTC_TRUE, XTAPI.XTC_TRUE, XTAPI.XTC_FALSE, XTAPI.XTC_TRUE);
             DisplayStatus();
         }
 
@@ -328,9 +328,9 @@ namespace DemoXTAPIVCSApplication {
         /// Login happens only if the selection dialog returns a user, and it uses the chosen GUID.
         /// </summary>
         private void btnLogin_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder userguid = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder userguid = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTSelectUser(userguid, "", "Mitarbeiter für Login wählen", "Bitte wählen Sie einen Mitarbeiter für den Sie sich einloggen wollen.") != 0) {
-                XTAPI.XTLoginByUserNr(userguid.ToString(), 1);
+                XTAPI.XTLoginByUserNr(userguid.ToString(), XTAPI.XTC_TRUE);
                 DisplayStatus();
             }
         }
@@ -405,11 +405,11 @@ namespace DemoXTAPIVCSApplication {
         #region "Selection dialogs/other Functions"
         private void btnSelectUser_Click(object sender, System.EventArgs e) { //Select user and return some user data
             System.Text.StringBuilder UserName = new System.Text.StringBuilder(80);
-            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             // A non-zero return means the dialog gave back a GUID, and only then is the name
             // looked up.
             if (XTAPI.XTSelectUser(UserGUID, "", "", "") != 0) { //User pressed OK, else canceled Dialog
-                XTAPI.XTUserGetName(UserName, UserGUID.ToString(), 1); //Return First_Lastname                
+                XTAPI.XTUserGetName(UserName, UserGUID.ToString(), XTAPI.XTC_TRUE); //Return First_Lastname                
                 lbSelectUsername.Text = UserName.ToString();
                 DisplayStatus();
             }
@@ -417,7 +417,7 @@ namespace DemoXTAPIVCSApplication {
 
         private void btnSelectClient_Click(object sender, System.EventArgs e) { //Select client and return some client data
             System.Text.StringBuilder ClientName = new System.Text.StringBuilder(80);
-            System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTSelectClient(ClientGUID, "", "", "") != 0) { //user pressed OK, else canceled Dialog
                 XTAPI.XTClientGetName(ClientName, ClientGUID.ToString());
                 lbSelectClientname.Text = ClientName.ToString();
@@ -427,11 +427,11 @@ namespace DemoXTAPIVCSApplication {
 
         private void btnSelectProject_Click(object sender, System.EventArgs e) { //Select project and return some project data
             System.Text.StringBuilder ProjectName = new System.Text.StringBuilder(255);
-            System.Text.StringBuilder ProjectNumber = new System.Text.StringBuilder(39);
-            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(39);
-            System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ProjectNumber = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
+            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
+            System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTSelectProject(ProjectGUID, ClientGUID, ProjectNumber, "", "", "") != 0) { //user pressed OK, else canceled Dialog
-                XTAPI.XTProjectGetName(ProjectName, ProjectGUID.ToString(), 1); //Return Of_projectnumber                
+                XTAPI.XTProjectGetName(ProjectName, ProjectGUID.ToString(), XTAPI.XTC_TRUE); //Return Of_projectnumber                
                 lbSelectProjectname.Text = ProjectName.ToString();
                 DisplayStatus();
             }
@@ -440,13 +440,13 @@ namespace DemoXTAPIVCSApplication {
         private void btnFindUser_Click(object sender, System.EventArgs e) { //Find user by personel number
             string sPersNr = Microsoft.VisualBasic.Interaction.InputBox("PersNr:", "", "", -1, -1);
             System.Text.StringBuilder UserName = new System.Text.StringBuilder(80);
-            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             // An empty entry returns early. This includes a cancelled InputBox, which returns an
             // empty string.
             if (sPersNr.Equals("")) return;
             if (!Int32.TryParse(sPersNr, out int nPersNr)) return;
             if (XTAPI.XTFindUserGUIDByNr(UserGUID, nPersNr) != 0) { //user pressed OK, else canceled Dialog
-                XTAPI.XTUserGetName(UserName, UserGUID.ToString(), 1); //Return First_Lastname                
+                XTAPI.XTUserGetName(UserName, UserGUID.ToString(), XTAPI.XTC_TRUE); //Return First_Lastname                
                 lbFindUsername.Text = UserName.ToString();
                 DisplayStatus();
             }
@@ -455,10 +455,10 @@ namespace DemoXTAPIVCSApplication {
         private void btnFindProject_Click(object sender, System.EventArgs e) { //Find project by project number
             string sProjectNumber = Microsoft.VisualBasic.Interaction.InputBox("Projektnummer:", "", "", -1, -1);
             System.Text.StringBuilder ProjectName = new System.Text.StringBuilder(255);
-            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (sProjectNumber.Equals("")) return;
             if (XTAPI.XTFindProjectGUIDByNr(ProjectGUID, sProjectNumber) != 0) { //user pressed OK, else canceled Dialog
-                XTAPI.XTProjectGetName(ProjectName, ProjectGUID.ToString(), 1); //Return Of_projectnumber                
+                XTAPI.XTProjectGetName(ProjectName, ProjectGUID.ToString(), XTAPI.XTC_TRUE); //Return Of_projectnumber                
                 lbFindProjectname.Text = ProjectName.ToString();
                 DisplayStatus();
             }
@@ -467,7 +467,7 @@ namespace DemoXTAPIVCSApplication {
         private void btnFindClient_Click(object sender, System.EventArgs e) { //Find client by customer number
             string sCustomerNr = Microsoft.VisualBasic.Interaction.InputBox("Kundennummer:", "", "", -1, -1);
             System.Text.StringBuilder ClientName = new System.Text.StringBuilder(255);
-            System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (sCustomerNr.Equals("")) return;
             if (!System.Int32.TryParse(sCustomerNr, out int nCustomerNr)) return;
             if (XTAPI.XTFindClientGUIDByNr(ClientGUID, nCustomerNr) != 0) { //user pressed OK, else canceled Dialog
@@ -479,7 +479,7 @@ namespace DemoXTAPIVCSApplication {
 
         private void btnCalcTimestampTotal_Click(object sender, EventArgs e) {
             System.Text.StringBuilder UserName = new System.Text.StringBuilder(255);
-            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             XTAPI.SYSTEMTIME st; //From
             st = default(XTAPI.SYSTEMTIME); //zero
             if (XTAPI.XTSelectUser(UserGUID, "", "", "") != 0) { //User pressed OK, else canceled Dialog
@@ -500,7 +500,7 @@ namespace DemoXTAPIVCSApplication {
         #region "New etc."
 
         private void btnClientNew_Click(object sender, System.EventArgs e) {
-            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             // The list is reloaded only when the dialog reports success; the new GUID in
             // ResultGUID is not read.
             if (XTAPI.XTDialogClientNew(ResultGUID) != 0) btnGetClients_Click(btnGetClients, e);
@@ -522,7 +522,7 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnProjectNew_Click(object sender, System.EventArgs e) {
-            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTDialogProjectNew(ResultGUID, "", "") != 0) btnGetProjects_Click(btnGetProjects, e);
         }
 
@@ -543,7 +543,7 @@ namespace DemoXTAPIVCSApplication {
             if (XTAPI.XTProjectGetData(lvProjects.SelectedItems[0].Text, ref Project) != 0) {
                 // The other fields keep the values XTProjectGetData filled in; only these three
                 // are overwritten before writing back.
-                Project.blinking = 1;
+                Project.blinking = XTAPI.XTC_TRUE;
                 Project.addtimestampmode = 2;
                 // Each run appends again, so "Alpha" becomes "Alpha - Changed" and then "Alpha -
                 // Changed - Changed".
@@ -556,7 +556,7 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnUserNew_Click(object sender, System.EventArgs e) {
-            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTDialogUserNew(ResultGUID, "NewUser") != 0) btnGetUsers_Click(btnGetUsers, e); //Login set to NewUser automatically (could lead to double login if 2 clients such as this running)
         }
 
@@ -572,7 +572,7 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnTimestampNew_Click(object sender, System.EventArgs e) {
-            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTDialogTimestampManualEntry("", "") != 0) btnGetTimes_Click(btnGetTimes, e);
         }
 
@@ -590,18 +590,18 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnClientAddContact_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder contactbId = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder contactbId = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             string ClientGUID = lvClients.SelectedItems[0].Text;
             // The new contact's id is returned in contactbId. It is then read back, changed and
             // written with XTClientContactSetData, so the changes go to the record just added.
-            if (XTAPI.XTClientContactAdd(contactbId, ClientGUID, "TESTLASTNAME", "TESTFIRSTNAME", "TESTKONTAKT", 4) != 0) {
+            if (XTAPI.XTClientContactAdd(contactbId, ClientGUID, "TESTLASTNAME", "TESTFIRSTNAME", "TESTKONTAKT", XTAPI.XTC_ContactType_Contact) != 0) {
                 XTAPI.XTClientContactdata ContactData;
                 ContactData = default(XTAPI.XTClientContactdata);
                 if (XTAPI.XTClientContactGetData(contactbId.ToString(), ref ContactData) != 0) {
                     ContactData.lastname = ContactData.lastname + " changed";
                     ContactData.title = "Dr.";
-                    ContactData.contacttype = 1;
-                    ContactData.active = 1;
+                    ContactData.contacttype = XTAPI.XTC_ContactType_Invoice;
+                    ContactData.active = XTAPI.XTC_TRUE;
                     XTAPI.XTClientContactSetData(ref ContactData);
                     // The edit dialog works on the client still selected in lvClients, which is
                     // where the contact was added.
@@ -611,8 +611,8 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnClientAddProject_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(39);
-            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
+            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             string ClientGUID = lvClients.SelectedItems[0].Text;
             // The project is created under the selected client. The GUID returned in ProjectGUID
             // is the one used for the user assignment and the later get/set.
@@ -624,8 +624,8 @@ namespace DemoXTAPIVCSApplication {
                     if (XTAPI.XTProjectGetData(ProjectGUID.ToString(), ref ProjectData) != 0) {
                         ProjectData.projectname = ProjectData.projectname + " changed";
                         ProjectData.progress = 50;
-                        ProjectData.teamproject = 1;
-                        ProjectData.hastimeaccount = 1;
+                        ProjectData.teamproject = XTAPI.XTC_TRUE;
+                        ProjectData.hastimeaccount = XTAPI.XTC_TRUE;
                         // incharge_nr is given the GUID string returned by the user selection
                         // dialog.
                         ProjectData.incharge_nr = UserGUID.ToString();
@@ -654,7 +654,7 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnTaskNew_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(39);
+            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (lvProjects.SelectedIndices.Count > 0 && lvUsers.SelectedIndices.Count > 0) { //We need a project and a user selected            
                 string ProjectGUID = lvProjects.SelectedItems[0].Text;
                 string UserGUID = lvUsers.SelectedItems[0].Text;
@@ -667,7 +667,7 @@ namespace DemoXTAPIVCSApplication {
                 XTAPI.XTTododata Taskdata;
                 Taskdata = default(XTAPI.XTTododata); //Defaultvalues
                 if (XTAPI.XTTaskGetData(lvTasks.SelectedItems[0].Text, ref Taskdata) != 0) {
-                    Taskdata.taskstate = 2;
+                    Taskdata.taskstate = XTAPI.XTC_Taskstate_InProgress;
                     Taskdata.taskstatecomment = "This is a Test";
                     Taskdata.minutesestimated = 154;
                     // A failed write shows an error. A successful one calls the shared selection
@@ -683,7 +683,7 @@ namespace DemoXTAPIVCSApplication {
         /// here.
         /// </summary>
         private void btnUserAdd_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(39); //detect new user               
+            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH); //detect new user               
             if (XTAPI.XTUserAdd(UserGUID, "TESTUSER", "Max", "Muster") != 0) { //Write new user succeeded                   
                 XTAPI.XTUserdata Userdata;
                 Userdata = default(XTAPI.XTUserdata); //Defaultvalues
@@ -701,18 +701,18 @@ namespace DemoXTAPIVCSApplication {
         /// </summary>
         private void btnStartProject_Click(object sender, EventArgs e) {
             if (lvProjects.SelectedIndices.Count > 0) {
-                XTAPI.XTSendCommand(0, lvProjects.SelectedItems[0].Text); //Start selected projec
+                XTAPI.XTSendCommand(XTAPI.XTCMD_START, lvProjects.SelectedItems[0].Text); //Start selected projec
                 DisplayStatus();
             }
         }
 
         private void btnStopProject_Click(object sender, EventArgs e) {
-            XTAPI.XTSendCommand(1, ""); //Stop timer from curent project
+            XTAPI.XTSendCommand(XTAPI.XTCMD_STOP, ""); //Stop timer from curent project
             DisplayStatus();
         }
 
         private void btnPauseProject_Click(object sender, EventArgs e) {
-            XTAPI.XTSendCommand(2, ""); //Pause timer from curent project
+            XTAPI.XTSendCommand(XTAPI.XTCMD_PAUSE, ""); //Pause timer from curent project
             DisplayStatus();
         }
         #endregion
