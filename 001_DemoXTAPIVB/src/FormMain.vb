@@ -244,11 +244,11 @@ Public Class FormMain
     Private Sub btnSelectProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectProject.Click
         Dim projectname As New StringBuilder(255)
         Dim projectguid As New StringBuilder(GUID_LENGTH)
+        Dim userguid As New StringBuilder(GUID_LENGTH)
         Dim clientguid As New StringBuilder(GUID_LENGTH)
-        Dim masterprojectguid As New StringBuilder(GUID_LENGTH)
 
         '// Show selection dialog
-        If CBool(XTSelectProject(projectguid, clientguid, masterprojectguid, "", "", "")) Then
+        If CBool(XTSelectProject(projectguid, userguid, clientguid, "", "", "")) Then
             XTProjectGetName(projectname, projectguid.ToString, XTC_TRUE)
             lbSelectProjectname.Text = projectname.ToString
             DisplayStatus()
@@ -305,7 +305,6 @@ Public Class FormMain
     End Sub
 
     Private Sub btnCalcTimestampTotal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcTimestampTotal.Click
-        Dim username As New StringBuilder(80)
         Dim userguid As New StringBuilder(GUID_LENGTH)
         Dim minutes As Integer
         Dim dtStart, dtEnd As SYSTEMTIME
@@ -590,8 +589,6 @@ Public Class FormMain
     End Sub
 
     Private Sub btnTimestampNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTimestampNew.Click
-        Dim guid As New StringBuilder(GUID_LENGTH)
-
         '// Show dialog for new timestamp
         If CBool(XTDialogTimestampManualEntry("", "")) = True Then
             '// Update data on form if user confirms data

@@ -310,7 +310,7 @@ namespace DemoXTAPIVCSApplication {
         #endregion
 
         #region "Logging in/out"
-        //Connecting to a SQEL database on any server
+        //Connecting to a SQL database on any server
         private void btnConnectMSSQL_Click(object sender, System.EventArgs e) {
             // Each value is asked for in turn. Cancelling one leaves it empty, and the connect
             // call is still made with all four. DisplayStatus then shows whether a connection
@@ -427,10 +427,10 @@ namespace DemoXTAPIVCSApplication {
 
         private void btnSelectProject_Click(object sender, System.EventArgs e) { //Select project and return some project data
             System.Text.StringBuilder ProjectName = new System.Text.StringBuilder(255);
-            System.Text.StringBuilder ProjectNumber = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
-            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             System.Text.StringBuilder ClientGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
-            if (XTAPI.XTSelectProject(ProjectGUID, ClientGUID, ProjectNumber, "", "", "") != 0) { //user pressed OK, else canceled Dialog
+            System.Text.StringBuilder ProjectGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
+            System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
+            if (XTAPI.XTSelectProject(ProjectGUID, UserGUID, ClientGUID, "", "", "") != 0) { //user pressed OK, else canceled Dialog
                 XTAPI.XTProjectGetName(ProjectName, ProjectGUID.ToString(), XTAPI.XTC_TRUE); //Return Of_projectnumber                
                 lbSelectProjectname.Text = ProjectName.ToString();
                 DisplayStatus();
@@ -478,7 +478,6 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnCalcTimestampTotal_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder UserName = new System.Text.StringBuilder(255);
             System.Text.StringBuilder UserGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             XTAPI.SYSTEMTIME st; //From
             st = default(XTAPI.SYSTEMTIME); //zero
@@ -572,7 +571,6 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnTimestampNew_Click(object sender, System.EventArgs e) {
-            System.Text.StringBuilder ResultGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             if (XTAPI.XTDialogTimestampManualEntry("", "") != 0) btnGetTimes_Click(btnGetTimes, e);
         }
 
@@ -590,14 +588,14 @@ namespace DemoXTAPIVCSApplication {
         }
 
         private void btnClientAddContact_Click(object sender, EventArgs e) {
-            System.Text.StringBuilder contactbId = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
+            System.Text.StringBuilder ContactGUID = new System.Text.StringBuilder(XTAPI.GUID_LENGTH);
             string ClientGUID = lvClients.SelectedItems[0].Text;
-            // The new contact's id is returned in contactbId. It is then read back, changed and
+            // The new contact's id is returned in ContactGUID. It is then read back, changed and
             // written with XTClientContactSetData, so the changes go to the record just added.
-            if (XTAPI.XTClientContactAdd(contactbId, ClientGUID, "TESTLASTNAME", "TESTFIRSTNAME", "TESTKONTAKT", XTAPI.XTC_ContactType_Contact) != 0) {
+            if (XTAPI.XTClientContactAdd(ContactGUID, ClientGUID, "TESTLASTNAME", "TESTFIRSTNAME", "TESTKONTAKT", XTAPI.XTC_ContactType_Contact) != 0) {
                 XTAPI.XTClientContactdata ContactData;
                 ContactData = default(XTAPI.XTClientContactdata);
-                if (XTAPI.XTClientContactGetData(contactbId.ToString(), ref ContactData) != 0) {
+                if (XTAPI.XTClientContactGetData(ContactGUID.ToString(), ref ContactData) != 0) {
                     ContactData.lastname = ContactData.lastname + " changed";
                     ContactData.title = "Dr.";
                     ContactData.contacttype = XTAPI.XTC_ContactType_Invoice;
